@@ -35,7 +35,7 @@ Public Class CommandLineParser
     Public Sub New(ByVal sCmdLine As String)
         Dim booIn As Boolean
         Dim chrSeparator As Char = Convert.ToChar(32)
-        Dim chrQualifier As Char = Convert.ToChar(34)
+        Dim chrQualifier As Char = ControlChars.Quote
         Dim i As Integer
         Dim sTemp As String
 
